@@ -176,7 +176,7 @@ Public Class GoogleSearchPage
                         ad.URLLine = s
 
                         '1 - URL, 2 - Scheduling Info...
-                        pos = InStr(pos + 1, adwords(v), "<br>")
+                        pos = InStr(CInt(pos + 1), adwords(v), "<br>")
                         If pos > 1 Then
                             pos += 3
                             ' This keeps everything after the "<br>" tag, e.g. a tag found at 40

@@ -138,12 +138,12 @@ Public Class SearchEngineResult
 End Class
 
 Public Class Keyword
-    Public Property au() As String
+    Public Property Keyword() As String
     ''' <summary>
-    ''' Returning au makes lists and text displays of a Keyword show that value.
+    ''' Returning Keyword makes lists and text displays of a Keyword show that value.
     ''' </summary>
     Public Overrides Function ToString() As String
-        Return au
+        Return Keyword
     End Function
 End Class
 

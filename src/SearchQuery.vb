@@ -23,7 +23,7 @@ Public Class SearchQuery
     Public Function ToQueryValue() As String
         ' Every occurrence of %keyword% is replaced. Only the keyword is URL-encoded, so the rest
         ' of the template must already be valid query text.
-        Return m_template.Replace("%keyword%", HttpUtility.UrlEncode(Me.Keyword.au))
+        Return m_template.Replace("%keyword%", HttpUtility.UrlEncode(Me.Keyword.Keyword))
     End Function
 
 End Class
