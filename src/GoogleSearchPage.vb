@@ -3,6 +3,8 @@ Option Explicit On
 Public Class GoogleSearchPage
     Inherits SearchEnginePage
     Public Sub New()
+        PageAds = New List(Of PageAd)
+        AdWords = New List(Of AdWord)
     End Sub
     ''' <summary>
     ''' Fills SearchTerm, TotalResults, StartingResult, PageAds, AdWords and Results from a saved
@@ -83,12 +85,12 @@ Public Class GoogleSearchPage
                 Dim ad As PageAd
                 pageAds = Split(sHTML, "<li>", , vbTextCompare)
                 If UBound(pageAds) > 0 Then
-                    ad = New PageAd
                     Dim pageAdsCounter As Integer = 1
                     For v = 0 To UBound(pageAds)
                         ' Only pieces that open with "<h3>" right after "<li>" count as page ads.
                         ' Their positions run from 1 in page order.
                         If pageAds(v).StartsWith("<h3>") Then
+                            ad = New PageAd
                             s = Trim(StringFromTo(pageAds(v), "adurl=", " ", False, False))
                             If s = "" Then : s = Trim(StringFromTo(pageAds(v), ";q=", """", False, False)) : End If
                             If s = "" Then : s = Trim(StringFromTo(pageAds(v), "&q=", " ", False, False)) : End If
@@ -209,7 +211,7 @@ Public Class GoogleSearchPage
             If UBound(er) < 1 Then : er = Split(s, "<div class=g") : End If
             If UBound(er) < 1 Then : ParseErrorDetails = "Unable to find regular google search results block..." : ErrorLog(sHTML, "google") : Return False : End If
 
-            For v = 4 To UBound(er)
+            For v = 1 To UBound(er)
                 r = New SearchEngineResult
 
                 If (v = 1 And InStr(1, er(v), "Weather</b> for", vbTextCompare)) Then
