@@ -75,5 +75,13 @@ Public Class Processing
     End Sub
 
     Private Sub Processing_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        ' Shown again for a new search, the control undoes what a stop did to it.
+        If Me.Visible Then
+            Me.btnStop.Enabled = True
+            Me.lblKeywords.Visible = True
+            Me.lblUrls.Visible = True
+            Me.lblProgress.Visible = True
+            Me.lblTask.Text = "Inspection In Progress..."
+        End If
     End Sub
 End Class
