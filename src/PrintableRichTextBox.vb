@@ -13,8 +13,8 @@ Public Class PrintableRichTextBox
     Public Function Print(ByVal charFrom As Integer, ByVal charTo As Integer, ByVal e As PrintPageEventArgs) As Integer
         Dim pageText As String = Me.Text.Substring(charFrom, charTo - charFrom)
         Dim charsFitted, linesFilled As Integer
-        e.Graphics.MeasureString(pageText, Me.Font, e.MarginBounds.Size, StringFormat.GenericTypographic, charsFitted, linesFilled)
-        e.Graphics.DrawString(pageText.Substring(0, charsFitted), Me.Font, Brushes.Black, e.MarginBounds, StringFormat.GenericTypographic)
+        e.Graphics.MeasureString(pageText, Me.Font, e.MarginBounds.Size, StringFormat.GenericDefault, charsFitted, linesFilled)
+        e.Graphics.DrawString(pageText.Substring(0, charsFitted), Me.Font, Brushes.Black, e.MarginBounds, StringFormat.GenericDefault)
         Return charFrom + charsFitted
     End Function
 
