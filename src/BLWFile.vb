@@ -80,7 +80,7 @@ Public Module BLWFile
             Using writer As New StreamWriter(fileName)
                 writer.WriteLine("Status,Keyword,URL,Notes")
                 For Each site In sites
-                    writer.WriteLine("{0},{1},{2},{3}", LinkStieStatusToString(site.Status), site.Keyword, site.PageUrl, site.Notes)
+                    writer.WriteLine("{0},{1},{2},{3}", LinkStieStatusToString(site.Status), CsvField(site.Keyword), CsvField(site.PageUrl), CsvField(site.Notes))
                 Next
                 writer.Flush()
                 writer.Close()
@@ -123,9 +123,9 @@ Public Module BLWFile
                 For Each site In sites
                     writer.WriteLine("<tr>")
                     writer.WriteLine(String.Format("<td width=""20%""><font face=""Verdana"" size=""2"">{0}</font></td>", LinkStieStatusToString(site.Status)))
-                    writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2"">{0}</font></td>", site.Keyword))
-                    writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2""><a href=""{0}"">{0}</a></font></td>", site.PageUrl))
-                    writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2"">{0}</font></td>", site.Notes))
+                    writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2"">{0}</font></td>", Web.HttpUtility.HtmlEncode(site.Keyword)))
+                    writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2""><a href=""{0}"">{0}</a></font></td>", Web.HttpUtility.HtmlEncode(site.PageUrl)))
+                    writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2"">{0}</font></td>", Web.HttpUtility.HtmlEncode(site.Notes)))
                     writer.WriteLine("</tr>")
                 Next
 
@@ -143,6 +143,14 @@ Public Module BLWFile
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Quotes a CSV field that holds a comma, quote or line break, doubling its quotes.
+    ''' </summary>
+    Private Function CsvField(ByVal s As String) As String
+        If s Is Nothing OrElse s.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return s
+        Return """" & s.Replace("""", """""") & """"
+    End Function
 
     Private Function ParseLinkSiteStatusEnum(ByVal s As String) As LinkSiteStatus
 

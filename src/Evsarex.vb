@@ -44,7 +44,7 @@ Public Module Evsarex
         lFromToID = InStr(1, sC, FromText)
         If lFromToID = 0 Then Return ""
 
-        lToID = InStr(lFromToID + Len(FromText) + 1, sC, ToText)
+        lToID = InStr(lFromToID + Len(FromText), sC, ToText)
         If lToID = 0 Then Return ""
 
         If IncludeFromText = True Then

@@ -122,7 +122,7 @@ Public MustInherit Class SearchEnginePage
         ' Err is the VB runtime error object, so this reports whatever error it currently
         ' holds. A nonzero number replaces the "Incomplete HTML" text.
         If Err.Number > 0 Then
-            ParseErrorDetails = "Parse" + engine + engine + "Page() Error -> " & Err.Description & " -> " & Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Ad Word Analyzer\" + engine + "parse.log"
+            ParseErrorDetails = "Parse" + engine + "Page() Error -> " & Err.Description & " -> " & Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\" + Reflection.Assembly.GetEntryAssembly().GetName().Name + "\" + engine + "parse.log"
         End If
     End Sub
 

@@ -38,6 +38,12 @@ Public Class ParserTests
     End Sub
 
     <Fact>
+    Public Sub EmptyTextBetweenMarkersIsFound()
+        Assert.Equal("", StringFromTo("<b></b> and <b>bold</b>", "<b>", "</b>", False))
+        Assert.Equal("<b>", StringFromTo("<b></b> and <b>bold</b>", "<b>", "</b>"))
+    End Sub
+
+    <Fact>
     Public Sub RejectsTruncatedPage()
         Dim page As New GoogleSearchPage
         Assert.False(page.ParseFromHTML("<html><head><title>cats - Google Search</title></head><body><div>About 3 results</div><ol><li cl", 0))

@@ -30,13 +30,15 @@ Public Class ProjectTests
 
     <Fact>
     Public Sub ExportsCsvAndHtml()
-        Dim csv = TempFile("p.csv"), html = TempFile("p.html")
-        BLWFile.SaveCSV(csv, Sites)
-        BLWFile.SaveHTML(html, Sites)
-        Assert.Equal({"Status,Keyword,URL,Notes", "Left Comment,dogs,http://a.example.edu/x,asked", "Ignore,dogs,http://b.example.com/y,", "New,cats,http://c.example.gov/z,"}, File.ReadAllLines(csv))
+        Dim csv = TempFile("p.csv"), html = TempFile("p.html"), list = Sites()
+        list(0).Notes = "asked, ""<b>owner</b>"""
+        BLWFile.SaveCSV(csv, list)
+        BLWFile.SaveHTML(html, list)
+        Assert.Equal({"Status,Keyword,URL,Notes", "Left Comment,dogs,http://a.example.edu/x,""asked, """"<b>owner</b>""""""", "Ignore,dogs,http://b.example.com/y,", "New,cats,http://c.example.gov/z,"}, File.ReadAllLines(csv))
         Dim page = File.ReadAllText(html)
         Assert.Contains("<a href=""http://c.example.gov/z"">http://c.example.gov/z</a>", page)
         Assert.Contains(">Ignore</font>", page)
+        Assert.Contains(">asked, &quot;&lt;b&gt;owner&lt;/b&gt;&quot;</font>", page)
         Assert.EndsWith("</html>", page.TrimEnd)
     End Sub
 

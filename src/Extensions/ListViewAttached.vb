@@ -73,10 +73,10 @@ Namespace Extensions
 
                 For Each column As GridViewColumn In flexcolumns
                     ' Spare width is shared equally. With 500 wide, 160 fixed and two flexible
-                    ' columns, each gets 170, then 140 after the 30 margin. Negative spare leaves
-                    ' widths unchanged.
+                    ' columns, each gets 170, then 140 after the 30 margin. Spare under the margin
+                    ' leaves widths unchanged.
                     Dim FixedWidthTemp = (lv.ActualWidth - fixedWidth) / flexcolumns.Count
-                    If FixedWidthTemp >= 0 Then
+                    If FixedWidthTemp >= 30 Then
                         column.Width = FixedWidthTemp - 30
                     End If
                 Next
