@@ -26,9 +26,9 @@ Public Module BLWFile
             linkSiteElement.SetAttribute("Details", site.Notes)
             linkSiteElement.SetAttribute("Keyword", site.Keyword)
             linkSiteElement.SetAttribute("PageRank", site.PageRank)
-            ' Status is stored as the label from LinkStieStatusToString, and
+            ' Status is stored as the label from LinkSiteStatusToString, and
             ' ParseLinkSiteStatusEnum maps those labels back, so the two must change together.
-            linkSiteElement.SetAttribute("Status", LinkStieStatusToString(site.Status))
+            linkSiteElement.SetAttribute("Status", LinkSiteStatusToString(site.Status))
             linkSiteElement.SetAttribute("URL", site.PageUrl)
             root.AppendChild(linkSiteElement)
         Next
@@ -80,7 +80,7 @@ Public Module BLWFile
             Using writer As New StreamWriter(fileName)
                 writer.WriteLine("Status,Keyword,URL,Notes")
                 For Each site In sites
-                    writer.WriteLine("{0},{1},{2},{3}", LinkStieStatusToString(site.Status), CsvField(site.Keyword), CsvField(site.PageUrl), CsvField(site.Notes))
+                    writer.WriteLine("{0},{1},{2},{3}", LinkSiteStatusToString(site.Status), CsvField(site.Keyword), CsvField(site.PageUrl), CsvField(site.Notes))
                 Next
                 writer.Flush()
                 writer.Close()
@@ -122,7 +122,7 @@ Public Module BLWFile
 
                 For Each site In sites
                     writer.WriteLine("<tr>")
-                    writer.WriteLine(String.Format("<td width=""20%""><font face=""Verdana"" size=""2"">{0}</font></td>", LinkStieStatusToString(site.Status)))
+                    writer.WriteLine(String.Format("<td width=""20%""><font face=""Verdana"" size=""2"">{0}</font></td>", LinkSiteStatusToString(site.Status)))
                     writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2"">{0}</font></td>", Web.HttpUtility.HtmlEncode(site.Keyword)))
                     writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2""><a href=""{0}"">{0}</a></font></td>", Web.HttpUtility.HtmlEncode(site.PageUrl)))
                     writer.WriteLine(String.Format("<td width=""20%"" align=""center""><font face=""Verdana"" size=""2"">{0}</font></td>", Web.HttpUtility.HtmlEncode(site.Notes)))
@@ -156,7 +156,7 @@ Public Module BLWFile
 
         Try
             ' Enum names are tried first, ignoring case. If that fails, the labels written by
-            ' LinkStieStatusToString are mapped, and anything else, including Nothing, becomes
+            ' LinkSiteStatusToString are mapped, and anything else, including Nothing, becomes
             ' New.
             Return CType([Enum].Parse(GetType(LinkSiteStatus), s, True), LinkSiteStatus)
         Catch ex As Exception
@@ -174,7 +174,7 @@ Public Module BLWFile
 
     End Function
 
-    Private Function LinkStieStatusToString(ByVal l As LinkSiteStatus) As String
+    Private Function LinkSiteStatusToString(ByVal l As LinkSiteStatus) As String
         ' Added is saved as "Left Comment", and any value not listed here is saved as New.
         Select Case l
             Case LinkSiteStatus.Added
