@@ -22,7 +22,7 @@ Public Class BPWebClient
     ''' <summary>
     ''' Set in seconds and kept in milliseconds, so 30 becomes 30000.
     ''' </summary>
-    Public Overloads Property Timout() As Integer
+    Public Overloads Property Timeout() As Integer
         Get
             Return m_timeout
         End Get

@@ -44,7 +44,7 @@ Public Class Crawler
             Dim templates = From line In File.ReadAllLines(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location) & "\resources\queries.txt")
                             Where line.Trim <> "" Select line.Trim
             Dim queries = (From k In m_keywords, t In templates Select New SearchQuery(t, k)).ToList
-            Dim client As New BPWebClient With {.UserAgent = "Mozilla/5.0 (Windows NT 6.1; rv:12.0) Gecko/20100101 Firefox/12.0", .Timout = 30}
+            Dim client As New BPWebClient With {.UserAgent = "Mozilla/5.0 (Windows NT 6.1; rv:12.0) Gecko/20100101 Firefox/12.0", .Timeout = 30}
             For Each query In queries
                 If query IsNot queries(0) AndAlso My.Settings.CourtesyDelay Then
                     ReportStatus(result, queries, True)
