@@ -24,7 +24,7 @@ Partial Class QueriesDialog
     Private Sub InitializeComponent()
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.btnOk = New System.Windows.Forms.Button()
-        Me.txtNotes = New System.Windows.Forms.TextBox()
+        Me.txtQueries = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.RestoreDefaultsButton = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -47,13 +47,13 @@ Partial Class QueriesDialog
         Me.btnOk.Text = "&Save"
         Me.btnOk.UseVisualStyleBackColor = True
         '
-        'txtNotes
+        'txtQueries
         '
-        Me.txtNotes.Location = New System.Drawing.Point(19, 40)
-        Me.txtNotes.Multiline = True
-        Me.txtNotes.Name = "txtNotes"
-        Me.txtNotes.Size = New System.Drawing.Size(791, 257)
-        Me.txtNotes.TabIndex = 5
+        Me.txtQueries.Location = New System.Drawing.Point(19, 40)
+        Me.txtQueries.Multiline = True
+        Me.txtQueries.Name = "txtQueries"
+        Me.txtQueries.Size = New System.Drawing.Size(791, 257)
+        Me.txtQueries.TabIndex = 5
         '
         'Label1
         '
@@ -81,7 +81,7 @@ Partial Class QueriesDialog
         Me.Controls.Add(Me.RestoreDefaultsButton)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOk)
-        Me.Controls.Add(Me.txtNotes)
+        Me.Controls.Add(Me.txtQueries)
         Me.Controls.Add(Me.Label1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
@@ -94,7 +94,7 @@ Partial Class QueriesDialog
     End Sub
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents btnOk As System.Windows.Forms.Button
-    Friend WithEvents txtNotes As System.Windows.Forms.TextBox
+    Friend WithEvents txtQueries As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents RestoreDefaultsButton As System.Windows.Forms.Button
 End Class

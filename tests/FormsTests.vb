@@ -25,7 +25,7 @@ Public Class FormsTests
             File.WriteAllText(queriesFile, "%keyword%+mine")
             Using dialog As New QueriesDialog
                 dialog.Show()
-                Assert.Equal("%keyword%+mine", dialog.txtNotes.Text)
+                Assert.Equal("%keyword%+mine", dialog.txtQueries.Text)
                 dialog.RestoreDefaultsButton.PerformClick()
                 Assert.Equal("%keyword%+mine", File.ReadAllText(queriesFile))
                 dialog.btnOk.PerformClick()
