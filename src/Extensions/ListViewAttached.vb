@@ -75,9 +75,9 @@ Namespace Extensions
                     ' Spare width is shared equally. With 500 wide, 160 fixed and two flexible
                     ' columns, each gets 170, then 140 after the 30 margin. Spare under the margin
                     ' leaves widths unchanged.
-                    Dim FixedWidthTemp = (lv.ActualWidth - fixedWidth) / flexcolumns.Count
-                    If FixedWidthTemp >= 30 Then
-                        column.Width = FixedWidthTemp - 30
+                    Dim widthShare = (lv.ActualWidth - fixedWidth) / flexcolumns.Count
+                    If widthShare >= 30 Then
+                        column.Width = widthShare - 30
                     End If
                 Next
                 lv.Tag = flexcolumns
